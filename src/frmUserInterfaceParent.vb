@@ -98,7 +98,7 @@ Public Class frmUserInterfaceParent
         Select Case frmSelect
             Case frmType.Key_Board
                 frm = New frmNumericKeyBoard()
-                frm.MdiParent = Me
+                frm.TopLevel = False
                 frm.Location = New Point(250, 20)
                 frm.Parent = SplitContainer2.Panel1
                 ' Each child gets a FormClosed handler, so every close leads to the next form
@@ -108,7 +108,7 @@ Public Class frmUserInterfaceParent
                 frm.Show()
             Case frmType.Select_Action
                 frm = New frmActionSelect()
-                frm.MdiParent = Me
+                frm.TopLevel = False
                 frm.Location = New Point(250, 100)
                 frm.Parent = SplitContainer2.Panel1
                 m_ChildFormNumber += 1
@@ -116,7 +116,7 @@ Public Class frmUserInterfaceParent
                 frm.Show()
             Case frmType.Select_Job
                 frm = New frmAlphaKeyBoard()
-                frm.MdiParent = Me
+                frm.TopLevel = False
                 frm.Location = New Point(70, 100)
                 frm.Parent = SplitContainer2.Panel1
                 m_ChildFormNumber += 1
@@ -124,7 +124,7 @@ Public Class frmUserInterfaceParent
                 frm.Show()
             Case frmType.Job_Action
                 frm = New frmJobActionSelect()
-                frm.MdiParent = Me
+                frm.TopLevel = False
                 frm.Location = New Point(300, 200)
                 frm.Parent = SplitContainer2.Panel1
                 m_ChildFormNumber += 1
