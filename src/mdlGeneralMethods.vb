@@ -149,8 +149,7 @@ Module mdlGeneralMethods
     End Sub
 
     ''' <summary>
-    ''' Seeds only the shift and break types. Start Job and End Job lookups return 0 until those
-    ''' rows exist.
+    ''' Seeds each action type that is missing, so that every transaction is saved with its type.
     ''' </summary>
     Public Sub InsertProgramRequiredLookupData()
         If GetTransactionTypeID("Start Shift") = 0 Then
@@ -168,6 +167,14 @@ Module mdlGeneralMethods
 
         If GetTransactionTypeID("End Break") = 0 Then
             InsertData("End Break")
+        End If
+
+        If GetTransactionTypeID("Start Job") = 0 Then
+            InsertData("Start Job")
+        End If
+
+        If GetTransactionTypeID("End Job") = 0 Then
+            InsertData("End Job")
         End If
 
     End Sub
