@@ -207,12 +207,11 @@ Module SqlServer
                 For i = 0 To statements.Count - 1
                     Dim result = Execute(statements(i), values)
                     Dim more = isRpc OrElse i < statements.Count - 1
-                    If result.Names.Count > 0 Then
-                        WriteRows(reply, result)
-                        WriteDone(reply, If(isRpc, DONEINPROC, DONE), If(more, DONE_MORE, 0S) Or DONE_COUNT, &HC1, result.Rows.Count)
-                    Else
-                        WriteDone(reply, If(isRpc, DONEINPROC, DONE), If(more, DONE_MORE, 0S) Or DONE_COUNT, 0, result.RowsAffected)
-                    End If
+                    ' A statement with columns is a SELECT (0xC1) and counts its rows.
+                    Dim isSelect = result.Names.Count > 0
+                    If isSelect Then WriteRows(reply, result)
+                    WriteDone(reply, If(isRpc, DONEINPROC, DONE), If(more, DONE_MORE, 0S) Or DONE_COUNT,
+                              If(isSelect, &HC1S, 0S), If(isSelect, result.Rows.Count, result.RowsAffected))
                 Next
             End SyncLock
         Catch ex As SqliteException
