@@ -23,10 +23,11 @@ Public Class frmUserInterfaceParent
     Private Sub FormAction()
         Select Case frmSelect
             Case frmType.Key_Board
-                ' Application.Exit returns here, so the credential check below still runs before
-                ' the program closes.
+                ' End stops the program once Application.Exit has closed the forms, so no
+                ' credential check runs for the shutdown code.
                 If gKeyBoardResult = "92270088" Then 'user wants to shutdown
                     Application.Exit()
+                    End
                 End If
                 gContact = CheckUserCredential(gKeyBoardResult)
                 ' An empty contact means the code was not accepted, so the keypad is shown again.
