@@ -66,10 +66,11 @@ Public Class frmAnnouncementAddEdit
                 Case "Cancel"
 
             End Select
-            ' Reached for Save and Cancel alike, but skipped if SaveData throws.
+            ' Reached for Save and Cancel alike, but skipped if SaveData throws: the form then stays
+            ' open and says that nothing was saved.
             Me.Close()
         Catch ex
-
+            MessageBox.Show("Announcement not saved : " & ex.Message, "Error - Save Announcement", MessageBoxButtons.OK)
         End Try
 
     End Sub

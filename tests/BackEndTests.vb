@@ -12,6 +12,26 @@ Public Class BackEndTests
     End Sub
 
     <Fact>
+    Public Sub FailedSaveSaysSoAndKeepsTheAnnouncementOpen()
+        Dim announcement = Open(New frmAnnouncementAddEdit)
+        announcement.txtMessage.Text = "Fire drill"
+        Dim message As Form = Nothing
+        WhenShown(Of Form)(Sub(f)
+                               message = f
+                               f.Close()
+                           End Sub, "Error - Save Announcement")
+        ' With the table away the insert fails, as it does when the database errors.
+        Execute("ALTER TABLE tAnnouncements RENAME TO tAnnouncementsAway")
+        Try
+            Click(announcement, "Save")
+        Finally
+            Execute("ALTER TABLE tAnnouncementsAway RENAME TO tAnnouncements")
+        End Try
+        Assert.NotNull(message)
+        Assert.False(announcement.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub AnnouncementIsAddedThenEditedThroughTheBackEnd()
         Dim backEnd = Open(New frmParent)
         WhenShown(Of frmAnnouncementAddEdit)(Sub(f)

@@ -41,11 +41,11 @@ Public MustInherit Class ClockTest
         Return frm
     End Function
 
-    ''' <summary>Once a form of this type is showing, for instance as a dialog, acts on it.</summary>
-    Protected Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
+    ''' <summary>Once a form of this type, with this title if one is given, is showing, for instance as a dialog, acts on it.</summary>
+    Protected Sub WhenShown(Of T As Form)(ByVal action As Action(Of T), Optional ByVal title As String = Nothing)
         Dim poll As New Timer With {.Interval = 50}
         AddHandler poll.Tick, Sub()
-                                  Dim frm = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                  Dim frm = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (title Is Nothing OrElse f.Text = title))
                                   If frm Is Nothing Then Return
                                   poll.Stop()
                                   action(frm)
