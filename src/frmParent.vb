@@ -23,6 +23,7 @@ Public Class frmParent
         gMessageID = lngMessageID
         Dim frm As New frmAnnouncementAddEdit
         frm.ShowDialog(Me)
+        frm.Dispose()
         LoadAnnouncements()
     End Sub
 

@@ -19,8 +19,8 @@ Public Class frmUserInterface
 #Region "Methods"
     ''' <summary>
     ''' Shows one dialog for the current state, records any action, picks the next state, then
-    ''' re-arms the timer. Every dialog hands back its choice through gKeyBoardResult, so read it
-    ''' straight after ShowDialog.
+    ''' disposes the dialog and re-arms the timer. Every dialog hands back its choice through
+    ''' gKeyBoardResult, so read it straight after ShowDialog.
     ''' </summary>
     Private Sub ShowForm()
 
@@ -29,7 +29,12 @@ Public Class frmUserInterface
                 frm = New frmNumericKeyBoard
                 frm.ShowDialog()
 
-                If gKeyBoardResult = "92270088" Then Application.Exit()
+                ' End stops the program once Application.Exit has closed the forms, so no
+                ' credential check runs and no timer is re-armed for the shutdown code.
+                If gKeyBoardResult = "92270088" Then
+                    Application.Exit()
+                    End
+                End If
 
                 ' An empty contact means the code was not recognised; the keypad is shown again.
                 gContact = CheckUserCredential(gKeyBoardResult)
@@ -114,6 +119,7 @@ Public Class frmUserInterface
                 End Select
 
         End Select
+        frm.Dispose()
         ' Going through the timer lets each pass return instead of recursing, and lets lblMsg
         ' repaint before the next dialog opens.
         SetTimer()
