@@ -85,8 +85,8 @@ Module mdlGeneralMethods
             Throw New System.Exception(ex.Message)
 
         Finally
-            l_adapter.Dispose()
-            l_connection.Close()
+            l_adapter?.Dispose()
+            l_connection?.Close()
 
         End Try
 
@@ -144,12 +144,13 @@ Module mdlGeneralMethods
             strSQL = "INSERT INTO tTransactionTypes (TransactionTypeDescription, TransactionTypeIsActive, TransactionTypeDate) VALUES ('" & strAction & "', 1, CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102))"
             nonquerySQL(strSQL)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
     ''' <summary>
     ''' Seeds each action type that is missing, so that every transaction is saved with its type.
+    ''' A failed insert reaches Main, which shows it and does not start.
     ''' </summary>
     Public Sub InsertProgramRequiredLookupData()
         If GetTransactionTypeID("Start Shift") = 0 Then
@@ -180,7 +181,7 @@ Module mdlGeneralMethods
     End Sub
     ''' <summary>
     ''' Each call advances gMessageID so that repeated calls step through today's announcements.
-    ''' When no ID above it remains, the second query starts again from the first row returned.
+    ''' When no ID above it remains, the second query starts again from the lowest ID.
     ''' Returns "" when none is active or on error.
     ''' </summary>
     Public Function GetDailyMessage(ByVal strPreviousMessage As String) As String
@@ -199,7 +200,8 @@ Module mdlGeneralMethods
             & "WHERE (AnnouncementStartDate <= CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd") & " 23:59:59', 102)) " _
             & "AND (AnnouncementEndDate > CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd") & " 00:00:00', 102)) " _
             & "AND (AnnouncementIsActive = 1)" _
-            & " AND (AnnouncementID > " & gMessageID & ")"
+            & " AND (AnnouncementID > " & gMessageID & ")" _
+            & " ORDER BY AnnouncementID"
             dset = returnSQLDataset(strSQL, "tAnnouncements")
 
             If dset.Tables(0).Rows.Count > 0 Then
@@ -213,7 +215,8 @@ Module mdlGeneralMethods
              & "FROM tAnnouncements " _
              & "WHERE (AnnouncementStartDate <= CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd") & " 23:59:59', 102)) " _
              & "AND (AnnouncementEndDate > CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd") & " 00:00:00', 102)) " _
-             & "AND (AnnouncementIsActive = 1)"
+             & "AND (AnnouncementIsActive = 1)" _
+             & " ORDER BY AnnouncementID"
             dset = returnSQLDataset(strSQL, "tAnnouncements")
 
             If dset.Tables(0).Rows.Count > 0 Then

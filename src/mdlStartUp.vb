@@ -63,7 +63,12 @@ Module mdlStartUp
         For Each singleproc As System.Diagnostics.Process In allProcces
             If singleproc.ProcessName = System.Diagnostics.Process.GetCurrentProcess.ProcessName Then
                 If singleproc.Id <> System.Diagnostics.Process.GetCurrentProcess.Id Then
-                    singleproc.Kill()
+                    ' One that has just exited, or that this user has no right to end, is left running.
+                    Try
+                        singleproc.Kill()
+                    Catch ex As System.ComponentModel.Win32Exception
+                    Catch ex As InvalidOperationException
+                    End Try
                 End If
             End If
         Next
