@@ -10,12 +10,10 @@ Module mdlGeneralMethods
     Public Function executescalarSQL(ByVal strQuery As String) As Long
         Try
             Dim l_conn As String = ConfigurationManager.AppSettings("ConnectionString")
-            Dim result As Long = 0
             Using l_connection As New System.Data.SqlClient.SqlConnection(l_conn)
                 Dim l_command As New System.Data.SqlClient.SqlCommand(strQuery, l_connection)
                 l_command.Connection.Open()
-                result = CLng(l_command.ExecuteScalar())
-                Return result
+                Return CLng(l_command.ExecuteScalar())
 
             End Using
         Catch ex As SqlException
@@ -31,13 +29,11 @@ Module mdlGeneralMethods
     Private Function executescalarSQL(ByVal strQuery As String, ByVal prmValue As SqlParameter) As Long
         Try
             Dim l_conn As String = ConfigurationManager.AppSettings("ConnectionString")
-            Dim result As Long = 0
             Using l_connection As New System.Data.SqlClient.SqlConnection(l_conn)
                 Dim l_command As New System.Data.SqlClient.SqlCommand(strQuery, l_connection)
                 l_command.Parameters.Add(prmValue)
                 l_command.Connection.Open()
-                result = CLng(l_command.ExecuteScalar())
-                Return result
+                Return CLng(l_command.ExecuteScalar())
 
             End Using
         Catch ex As SqlException
@@ -51,12 +47,10 @@ Module mdlGeneralMethods
     Public Function nonquerySQL(ByVal strQuery As String) As Integer
         Try
             Dim l_conn As String = ConfigurationManager.AppSettings("ConnectionString")
-            Dim result As Integer = 0
             Using l_connection As New System.Data.SqlClient.SqlConnection(l_conn)
                 Dim l_command As New System.Data.SqlClient.SqlCommand(strQuery, l_connection)
                 l_command.Connection.Open()
-                result = CInt(l_command.ExecuteNonQuery())
-                Return result
+                Return l_command.ExecuteNonQuery()
 
             End Using
         Catch ex As SqlException
@@ -273,24 +267,23 @@ Module mdlGeneralMethods
     Public Function GetLastTransaction(ByVal lngContactID As Long) As DataSet
         Try
             Dim strSql As String
-            Dim dset As DataSet
 
-            Dim lngStartShiftID As Long
-            Dim lngEndShiftID As Long
-            Dim strTempDate As Date
+            Dim lngStartJobID As Long
+            Dim lngEndJobID As Long
+            Dim datPreviousDayStart As Date
             Dim datStart As Date
-            Dim timSpan As Date
+            Dim datWindowStart As Date
 
-            lngStartShiftID = GetTransactionTypeID("Start Job")
-            lngEndShiftID = GetTransactionTypeID("End Job")
+            lngStartJobID = GetTransactionTypeID("Start Job")
+            lngEndJobID = GetTransactionTypeID("End Job")
 
             ' DayStart is appended to today's date and parsed back into a Date. With DayStart
             ' 06:00, the window runs from 06:00:01 yesterday up to now.
             datStart = Format(Now, "yyyy-MM-dd " & gDayStartHour)
 
-            strTempDate = datStart.AddDays(-1)
+            datPreviousDayStart = datStart.AddDays(-1)
 
-            timSpan = strTempDate.AddSeconds(1)
+            datWindowStart = datPreviousDayStart.AddSeconds(1)
 
             strSql = "SELECT TOP (1) tTransactions.TransactionID, " _
                       & "tTransactionTypes.TransactionTypeDescription, " _
@@ -300,15 +293,14 @@ Module mdlGeneralMethods
                       & "INNER JOIN tTransactions ON tTransactionTypes.TransactionTypeID = tTransactions.TransactionTypeID " _
                       & "WHERE (tTransactions.ContactID = " & lngContactID & ") " _
                       & "AND (tTransactionTypes.TransactionTypeIsActive = 1) " _
-                      & "AND (tTransactions.TransactionDate BETWEEN CONVERT(DATETIME, '" & Format(timSpan, "yyyy-MM-dd HH:mm:ss") & "', 102) " _
+                      & "AND (tTransactions.TransactionDate BETWEEN CONVERT(DATETIME, '" & Format(datWindowStart, "yyyy-MM-dd HH:mm:ss") & "', 102) " _
                       & "AND CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102)) " _
                       & "AND (tTransactions.TransactionIsActive = 1) " _
-                      & "AND (tTransactionTypes.TransactionTypeID <> " & lngStartShiftID & ") " _
-                      & "AND (tTransactionTypes.TransactionTypeID <> " & lngEndShiftID & ") " _
+                      & "AND (tTransactionTypes.TransactionTypeID <> " & lngStartJobID & ") " _
+                      & "AND (tTransactionTypes.TransactionTypeID <> " & lngEndJobID & ") " _
                       & "ORDER BY tTransactions.TransactionDate DESC"
 
-            dset = returnSQLDataset(strSql, "tTransactions")
-            Return dset
+            Return returnSQLDataset(strSql, "tTransactions")
 
         Catch ex As Exception
             Return Nothing
@@ -324,15 +316,12 @@ Module mdlGeneralMethods
     Public Function GetJobID(ByVal strJobNumber As String) As Long
         Try
             Dim strSQL As String
-            Dim lngJobID As Long
-            lngJobID = 0
 
             strSQL = "SELECT tJobs.JobID, tJobs.JobDescription, xCompanies.CompanyName " _
                            & "FROM tJobs INNER JOIN xCompanies ON tJobs.CompanyID = xCompanies.CompanyID " _
                            & "WHERE (tJobs.JobCode = @JobCode)"
 
-            lngJobID = executescalarSQL(strSQL, New SqlParameter("@JobCode", If(strJobNumber, "")))
-            Return lngJobID
+            Return executescalarSQL(strSQL, New SqlParameter("@JobCode", If(strJobNumber, "")))
         Catch ex As Exception
 
         End Try
@@ -345,7 +334,6 @@ Module mdlGeneralMethods
         Try
 
             Dim strSQL As String
-            Dim intRows As Integer
 
 
             strSQL = "INSERT INTO tlnkJobTransactions (JobID, TransactionID, lnkJobTransactionDate, " _
@@ -353,8 +341,7 @@ Module mdlGeneralMethods
             & "VALUES (" & lngJobID & ", " & lngTransactionID & ", CONVERT(DATETIME, '" _
             & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102), 1, 1)"
 
-            intRows = nonquerySQL(strSQL)
-            If intRows = 1 Then
+            If nonquerySQL(strSQL) = 1 Then
                 Return True
             Else
                 Return False
@@ -370,7 +357,6 @@ Module mdlGeneralMethods
     ''' </summary>
     Public Function SaveTransactionRecord(ByVal lngContactID As Long, ByVal acTye As acAction) As Long
 
-        Dim lngNewID As Long
         Dim strSql As String
         Dim lngTypeID As Long
         strSql = ""
@@ -398,8 +384,7 @@ Module mdlGeneralMethods
         & "CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102), " & lngTypeID & ", 1, " _
         & "CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102), 'Valid',0);select scope_identity()"
 
-        lngNewID = executescalarSQL(strSql)
-        Return lngNewID
+        Return executescalarSQL(strSql)
     End Function
 
 
