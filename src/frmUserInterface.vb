@@ -49,9 +49,8 @@ Public Class frmUserInterface
             Case frmType.Select_Action
                 frm = New frmActionSelect
                 frm.ShowDialog()
-                Dim acType As String = gKeyBoardResult
                 ' Matching is exact and case-sensitive; any other result goes back to code entry.
-                Select Case acType
+                Select Case gKeyBoardResult
                     Case "Start Shift"
                         frmSelect = frmType.Key_Board
                         SaveTransactionRecord(gContactID, acAction.Start_Shift)
@@ -96,20 +95,19 @@ Public Class frmUserInterface
             Case frmType.Job_Action
                 frm = New frmJobActionSelect
                 frm.ShowDialog()
-                Dim lngJobID As Long = gJobID
                 Dim lngTrnRecID As Long
                 Select Case gKeyBoardResult
                     Case "Start Job"
                         ' The transaction is saved first because its returned record ID is needed
                         ' to link it to the job.
                         lngTrnRecID = SaveTransactionRecord(gContactID, acAction.Start_Job)
-                        SaveJobTransactionLink(lngJobID, lngTrnRecID)
+                        SaveJobTransactionLink(gJobID, lngTrnRecID)
                         frmSelect = frmType.Key_Board
                         Me.lblMsg.Text = gContact & " - Start Job (Job No. " & gJobNumber & ") - " & Format$(Now, "dd/MM/yyyy HH:mm:ss")
 
                     Case "End Job"
                         lngTrnRecID = SaveTransactionRecord(gContactID, acAction.End_Job)
-                        SaveJobTransactionLink(lngJobID, lngTrnRecID)
+                        SaveJobTransactionLink(gJobID, lngTrnRecID)
                         frmSelect = frmType.Key_Board
                         Me.lblMsg.Text = gContact & " - End Job (Job No. " & gJobNumber & ") - " & Format$(Now, "dd/MM/yyyy HH:mm:ss")
 
@@ -140,7 +138,7 @@ Public Class frmUserInterface
         Else
             applicationTitle = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
         End If
-        Me.Text = String.Format("{0} {1} {2}", applicationTitle, " " & " Version : " & Application.ProductVersion, "")
+        Me.Text = String.Format("{0} {1} {2}", applicationTitle, "  Version : " & Application.ProductVersion, "")
 
         'Initialise variables
         lblMsg.Text = ""

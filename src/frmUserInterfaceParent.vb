@@ -73,19 +73,18 @@ Public Class frmUserInterfaceParent
                 End If
 
             Case frmType.Job_Action
-                Dim iJobID As Long = gJobID
-                Dim iTransactionRecordID As Long
+                Dim lngTransactionRecordID As Long
                 Select Case gKeyBoardResult
                     Case "Start Job"
                         ' The transaction must be saved first because its returned ID is what
                         ' links it to the job.
-                        iTransactionRecordID = SaveTransactionRecord(gContactID, acAction.Start_Job)
-                        SaveJobTransactionLink(iJobID, iTransactionRecordID)
+                        lngTransactionRecordID = SaveTransactionRecord(gContactID, acAction.Start_Job)
+                        SaveJobTransactionLink(gJobID, lngTransactionRecordID)
                         frmSelect = frmType.Key_Board
                         ToolStripStatusLabel1.Text = gContact & " - Start Job (Job No. " & gJobNumber & ") - " & Format(Now(), "dd/MM/yyyy HH:mm:ss")
                     Case "End Job"
-                        iTransactionRecordID = SaveTransactionRecord(gContactID, acAction.End_Job)
-                        SaveJobTransactionLink(iJobID, iTransactionRecordID)
+                        lngTransactionRecordID = SaveTransactionRecord(gContactID, acAction.End_Job)
+                        SaveJobTransactionLink(gJobID, lngTransactionRecordID)
                         frmSelect = frmType.Key_Board
                         ToolStripStatusLabel1.Text = gContact & " - End Job (Job No. " & gJobNumber & ") - " & Format(Now(), "dd/MM/yyyy HH:mm:ss")
                     ' Any other choice returns to action selection, so the same contact stays
