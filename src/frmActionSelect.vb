@@ -38,15 +38,15 @@ Public Class frmActionSelect
         Try
             Dim ds As DataSet
             ds = GetLastTransaction(gContactID)
-            Dim StartDT As String
+            Dim strLastAction As String
 
             ' Only exactly one row changes the buttons; zero or several rows, an unmatched
             ' description, or a failed lookup leave every button enabled as designed.
             If ds.Tables(0).Rows.Count = 1 Then
                 ' These descriptions must match the button texts exactly, so the button for the
                 ' last recorded action is the one disabled.
-                StartDT = ds.Tables(0).Rows(0)("TransactionTypeDescription")
-                Select Case StartDT
+                strLastAction = ds.Tables(0).Rows(0)("TransactionTypeDescription")
+                Select Case strLastAction
                     Case "Start Shift"
 
                         btnStartShift.Enabled = False

@@ -42,7 +42,7 @@ Public Class frmAnnouncementAddEdit
         nonquerySQL(sSQL)
     End Sub
 
-    Private Sub frmUserAddEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAnnouncementAddEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Zero or below means add.
         If gMessageID > 0 Then
             Me.Text = "Announcement - Edit"
@@ -56,10 +56,8 @@ Public Class frmAnnouncementAddEdit
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
-        Dim ex As Exception
         Try
-            Dim sKey As String = e.Item.Key
-            Select Case sKey
+            Select Case e.Item.Key
                 Case "Save"
                     ' Save 
                     Call SaveData()
@@ -69,7 +67,7 @@ Public Class frmAnnouncementAddEdit
             ' Reached for Save and Cancel alike, but skipped if SaveData throws: the form then stays
             ' open and says that nothing was saved.
             Me.Close()
-        Catch ex
+        Catch ex As Exception
             MessageBox.Show("Announcement not saved : " & ex.Message, "Error - Save Announcement", MessageBoxButtons.OK)
         End Try
 
